@@ -43,6 +43,8 @@ Public Class frmQuickRS
                 frmAbout.LogoPictureBox.Image = My.Resources.QuickRS
                 frmAbout.ShowDialog()
                 frmAbout.Dispose()
+            Case Keys.F5
+                cmdExec.PerformClick()
             Case Else
         End Select
     End Sub
@@ -399,6 +401,7 @@ Public Class frmQuickRS
         sbrFileCount.Text = "0/" & UBound(strFileList) + 1
 
         Dim bmpWork As Image
+        FORM_CONTROL(False)
         ' 処理
         For intLoop As Integer = 0 To UBound(strFileList)
             sbrFileCount.Text = CStr(intLoop + 1) & "/" & UBound(strFileList) + 1
@@ -448,6 +451,7 @@ Public Class frmQuickRS
                 End If
             End If
         Next
+        FORM_CONTROL(True)
     End Sub
 
     ''' <summary>
@@ -555,7 +559,7 @@ Public Class frmQuickRS
         ' nearest-neighbour drawing above only affects the preview.
         bmpResize = New Bitmap(bmpSource, intResizeWidth, intResizeHeight)
 
-        strOutputFile = strDirectory & "\" & strNameOnly & strResizedAppend
+        strOutputFile = Path.Combine(strDirectory, strNameOnly & strResizedAppend)
 
         ' Index 0 reuses the source extension and the detected input format.
         If intSelectedIndex = 0 Then
