@@ -561,7 +561,9 @@ Public Class frmQuickRS
 
         strOutputFile = Path.Combine(strDirectory, strNameOnly & strResizedAppend)
 
-        ' Index 0 reuses the source extension and the detected input format.
+        ' Index 0 reuses the source extension and the detected input format. GDI+ has encoders
+        ' only for BMP, GIF, JPEG, PNG and TIFF, so Exif is written as JPEG, a memory bitmap as
+        ' BMP, an icon by SaveIcon, and a metafile not at all.
         If intSelectedIndex = 0 Then
             strOutputFile = strOutputFile & strExtension
 
@@ -575,17 +577,15 @@ Public Class frmQuickRS
                 Case 4
                     bmpResize.Save(strOutputFile, ImageFormat.Png)
                 Case 5
-                    bmpResize.Save(strOutputFile, ImageFormat.Exif)
+                    bmpResize.Save(strOutputFile, ImageFormat.Jpeg)
                 Case 6
                     bmpResize.Save(strOutputFile, ImageFormat.Tiff)
                 Case 7
-                    bmpResize.Save(strOutputFile, ImageFormat.Icon)
-                Case 8
-                    bmpResize.Save(strOutputFile, ImageFormat.Emf)
-                Case 9
-                    bmpResize.Save(strOutputFile, ImageFormat.Wmf)
+                    SaveIcon(bmpResize, strOutputFile)
+                Case 8, 9
+                    sbrStatus.Text = "メタファイル形式では保存できません"
                 Case 10
-                    bmpResize.Save(strOutputFile, ImageFormat.MemoryBmp)
+                    bmpResize.Save(strOutputFile, ImageFormat.Bmp)
             End Select
 
             ' Skips the conversion branch and goes straight to the shared disposal.
@@ -604,17 +604,15 @@ Public Class frmQuickRS
             Case 4
                 bmpResize.Save(strOutputFile, ImageFormat.Png)
             Case 5
-                bmpResize.Save(strOutputFile, ImageFormat.Exif)
+                bmpResize.Save(strOutputFile, ImageFormat.Jpeg)
             Case 6
                 bmpResize.Save(strOutputFile, ImageFormat.Tiff)
             Case 7
-                bmpResize.Save(strOutputFile, ImageFormat.Icon)
-            Case 8
-                bmpResize.Save(strOutputFile, ImageFormat.Emf)
-            Case 9
-                bmpResize.Save(strOutputFile, ImageFormat.Wmf)
+                SaveIcon(bmpResize, strOutputFile)
+            Case 8, 9
+                sbrStatus.Text = "メタファイル形式では保存できません"
             Case 10
-                bmpResize.Save(strOutputFile, ImageFormat.MemoryBmp)
+                bmpResize.Save(strOutputFile, ImageFormat.Bmp)
         End Select
 
 Terminater:
@@ -624,6 +622,28 @@ Terminater:
         bmpSource = Nothing
         bmpResize = Nothing
 
+    End Sub
+
+    ''' <summary>
+    ''' Writes an icon file that holds the one image as PNG data: the 6-byte header, one 16-byte
+    ''' entry and the PNG. An entry stores a width or height of 256 or more as 0.
+    ''' </summary>
+    Private Sub SaveIcon(ByVal bmpIcon As Bitmap, ByVal strIconFile As String)
+        Dim stmPng As New MemoryStream
+
+        bmpIcon.Save(stmPng, ImageFormat.Png)
+
+        Using bwIcon As New BinaryWriter(File.Create(strIconFile))
+            ' Reserved, type 1 (icon), one image.
+            bwIcon.Write(New Byte() {0, 0, 1, 0, 1, 0})
+            bwIcon.Write(CByte(If(bmpIcon.Width < 256, bmpIcon.Width, 0)))
+            bwIcon.Write(CByte(If(bmpIcon.Height < 256, bmpIcon.Height, 0)))
+            ' No palette, reserved, 1 plane, 32 bits per pixel.
+            bwIcon.Write(New Byte() {0, 0, 1, 0, 32, 0})
+            bwIcon.Write(CInt(stmPng.Length))
+            bwIcon.Write(22)
+            bwIcon.Write(stmPng.ToArray())
+        End Using
     End Sub
 
     ''' <summary>

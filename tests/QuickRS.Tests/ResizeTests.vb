@@ -72,6 +72,26 @@ Public Class ResizeTests
         frm.cmdExec.PerformClick()
         Assert.Equal({"photo_W80.png"}, Written())
         Assert.Equal(ImageFormat.Png, Read("photo_W80.png").Format)
+
+        ' GDI+ has no encoder for these: Exif is JPEG data, a memory bitmap BMP, an icon holds
+        ' PNG data after its 22-byte header, and a metafile is not written.
+        frm.cbxFormat.SelectedIndex = 5
+        frm.cmdExec.PerformClick()
+        Assert.Equal(ImageFormat.Jpeg, Read("photo_W80.exif").Format)
+        frm.cbxFormat.SelectedIndex = 10
+        frm.cmdExec.PerformClick()
+        Assert.Equal(ImageFormat.Bmp, Read("photo_W80.bmp").Format)
+        frm.cbxFormat.SelectedIndex = 7
+        frm.cmdExec.PerformClick()
+        Dim bytIcon() As Byte = File.ReadAllBytes(Path.Combine(strFolder, "photo_W80.ico"))
+        Assert.Equal(New Byte() {0, 0, 1, 0, 1, 0, 80, 40}, bytIcon.Take(8))
+        Using img As Image = Image.FromStream(New MemoryStream(bytIcon, 22, bytIcon.Length - 22))
+            Assert.Equal(New Size(80, 40), img.Size)
+        End Using
+        frm.cbxFormat.SelectedIndex = 8
+        frm.cmdExec.PerformClick()
+        Assert.False(File.Exists(Path.Combine(strFolder, "photo_W80.emf")))
+        Assert.Equal("メタファイル形式では保存できません", frm.sbrStatus.Text)
     End Sub
 
     <Fact>
