@@ -513,7 +513,11 @@ Public Class frmQuickRS
         ' 最近傍補間法によってコピーする
         graOutput.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
         graOutput.DrawImage(bmpSource, 0, 0, intDrawWidth, intDrawHeight)
-        ' bmpLayerDraw is not disposed because PictureBox1 now displays it.
+        ' bmpLayerDraw is not disposed because PictureBox1 now displays it; the preview it replaces
+        ' is disposed.
+        If Not PictureBox1.Image Is Nothing Then
+            PictureBox1.Image.Dispose()
+        End If
         PictureBox1.Image = bmpLayerDraw
 
         graOutput.Dispose()
@@ -535,8 +539,8 @@ Public Class frmQuickRS
                 strResizedAppend = "_W" & CStr(intWidth)
 
                 ' Keeps the aspect ratio. For example, 1600x1200 at width 800 gives 1200*800/1600
-                ' = 600. CInt rounds the quotient.
-                intResizeHeight = CInt((intZoomHeight * intWidth) / intZoomWidth)
+                ' = 600. CInt rounds the quotient, and a size that rounds to 0 becomes 1.
+                intResizeHeight = Math.Max(1, CInt((intZoomHeight * intWidth) / intZoomWidth))
             End If
         Else
             If intHeight <> 0 Then
@@ -544,11 +548,11 @@ Public Class frmQuickRS
 
                 strResizedAppend = "_H" & CStr(intHeight)
 
-                intResizeWidth = CInt((intZoomWidth * intHeight) / intZoomHeight)
+                intResizeWidth = Math.Max(1, CInt((intZoomWidth * intHeight) / intZoomHeight))
             Else
                 ' Percent of the source size. For example, 1600x1200 at 50 gives 800x600.
-                intResizeWidth = CInt((intZoomWidth * intZoom) / 100)
-                intResizeHeight = CInt((intZoomHeight * intZoom) / 100)
+                intResizeWidth = Math.Max(1, CInt((intZoomWidth * intZoom) / 100))
+                intResizeHeight = Math.Max(1, CInt((intZoomHeight * intZoom) / 100))
 
                 strResizedAppend = "_" & CStr(intZoom) & "%"
             End If
