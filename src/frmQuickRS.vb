@@ -35,7 +35,7 @@ Public Class frmQuickRS
     ''' <summary>
     ''' KeyPreview is set on the form, so F1 reaches here even while a text box has focus.
     ''' </summary>
-    Private Sub frmbakCopy_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmQuickRS_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Dim frmAbout As frmAbout
         Select Case e.KeyCode
             Case Keys.F1
