@@ -474,8 +474,8 @@ Public Class frmQuickRS
         Dim intResizeWidth As Integer
         Dim intResizeHeight As Integer
 
-        Dim imgZoom As Double
-        Dim imgHeight As Double
+        Dim dblWidthRatio As Double
+        Dim dblHeightRatio As Double
 
         Dim graOutput As Graphics
 
@@ -498,16 +498,16 @@ Public Class frmQuickRS
         ' Tries the width-fit ratio first and falls back to the height-fit ratio if the height
         ' would overflow. For example, 1000x1000 into 464x261 gives 464x464 first, which is too
         ' tall, so it uses 0.261 and gets 261x261.
-        imgZoom = PictureBox1.Width / intZoomWidth
-        imgHeight = PictureBox1.Height / intZoomHeight
+        dblWidthRatio = PictureBox1.Width / intZoomWidth
+        dblHeightRatio = PictureBox1.Height / intZoomHeight
 
-        If Math.Truncate(intZoomWidth * imgZoom) <= PictureBox1.Width And _
-            Math.Truncate(intZoomHeight * imgZoom) <= PictureBox1.Height Then
-            intDrawWidth = CInt(Math.Truncate(intZoomWidth * imgZoom))
-            intDrawHeight = CInt(Math.Truncate(intZoomHeight * imgZoom))
+        If Math.Truncate(intZoomWidth * dblWidthRatio) <= PictureBox1.Width And _
+            Math.Truncate(intZoomHeight * dblWidthRatio) <= PictureBox1.Height Then
+            intDrawWidth = CInt(Math.Truncate(intZoomWidth * dblWidthRatio))
+            intDrawHeight = CInt(Math.Truncate(intZoomHeight * dblWidthRatio))
         Else
-            intDrawWidth = CInt(Math.Truncate(intZoomWidth * imgHeight))
-            intDrawHeight = CInt(Math.Truncate(intZoomHeight * imgHeight))
+            intDrawWidth = CInt(Math.Truncate(intZoomWidth * dblHeightRatio))
+            intDrawHeight = CInt(Math.Truncate(intZoomHeight * dblHeightRatio))
         End If
 
         ' 最近傍補間法によってコピーする
