@@ -479,10 +479,9 @@ Public Class frmQuickRS
 
         Dim graOutput As Graphics
 
-        strNameOnly = strInputFile
         ' For example, C:\a\photo.jpg splits into C:\a, photo and .jpg.
-        strDirectory = Path.GetDirectoryName(strNameOnly)
-        strNameOnly = Path.GetFileNameWithoutExtension(strNameOnly)
+        strDirectory = Path.GetDirectoryName(strInputFile)
+        strNameOnly = Path.GetFileNameWithoutExtension(strInputFile)
         strExtension = Path.GetExtension(strInputFile)
 
         ' A fresh preview canvas for each file, the same size as PictureBox1, so the preview shows
